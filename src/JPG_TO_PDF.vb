@@ -173,11 +173,11 @@ Friend Class JPG_to_PDF
                 FileIO.FileSystem.CopyFile(mPathJpg, Me.ImageFileName, True)
             Else
                 img.Save(Me.ImageFileName, GetEncoder(ImageFormat.Jpeg), myEncoderParameters)
-
-                Me.Count_JPG = Me.Count_JPG + 1
-
-                RaiseEvent JPG_Compress_End(mPathJpg)
             End If
+
+            Me.Count_JPG = Me.Count_JPG + 1
+
+            RaiseEvent JPG_Compress_End(mPathJpg)
 
 
             img.Dispose()
