@@ -140,7 +140,7 @@ Friend Class JPG_to_PDF
                 Return True
             Catch ex As Exception
 
-
+                RaiseEvent JPG_NOT_Compressed(mpathJpg, ex.ToString)
                 Return False
             End Try
 
@@ -154,8 +154,9 @@ Friend Class JPG_to_PDF
     Private Function CompressJPG(ByVal mPathJpg As String, ByVal mQual As Long) As Boolean
 
         RaiseEvent JPG_Compress_Begun(mPathJpg)
+        Dim img As Bitmap = Nothing
         Try
-            Dim img As Bitmap = CType(Bitmap.FromFile(mPathJpg), Bitmap)
+            img = CType(Bitmap.FromFile(mPathJpg), Bitmap)
             Dim myEncoder As Encoder
 
             Dim myEncoderParameters As EncoderParameters
@@ -183,6 +184,8 @@ Friend Class JPG_to_PDF
             img.Dispose()
             Return True
         Catch ex As Exception
+            ' The source file stays locked until its bitmap is released.
+            If img IsNot Nothing Then img.Dispose()
             RaiseEvent JPG_NOT_Compressed(mPathJpg, ex.ToString)
             Return False
         End Try

@@ -86,8 +86,9 @@ Public Class frmMain
                 ' Лочим интерфейс
                 LockUnlock_State_Form(False)
 
-                ' Запускаем обработку файлов
-                BackgroundWorker1.RunWorkerAsync()
+                ' Запускаем обработку файлов. The path goes as the argument, since the worker thread
+                ' must not read TextBox1.
+                BackgroundWorker1.RunWorkerAsync(TextBox1.Text)
 
             Else
                 MsgBox("Укажите директорию для обработки", MsgBoxStyle.Exclamation, "Нет данных для обработки")
@@ -167,9 +168,10 @@ Public Class frmMain
     ' -----------------------------------------------------------------------
 
     '----------------------Для экземпляра mPDFMaker---------------------------
+    ' These events come from CreatePdf on the worker thread, so labels are set through Invoke.
     ' Начало сжатия jpg
     Private Sub mPDFMaker_JPG_Compress_Begun(ByVal JPGName As String) Handles mPDFMaker.JPG_Compress_Begun
-        lblInfo.Text = "Сжимается файл " & JPGName
+        Invoke(Sub() lblInfo.Text = "Сжимается файл " & JPGName)
     End Sub
     Private Sub mPDFMaker_JPG_Compress_End(ByVal JPGName As String) Handles mPDFMaker.JPG_Compress_End
         ' Посылаем сообщение о завершении сжатия
@@ -178,14 +180,16 @@ Public Class frmMain
     End Sub
     Private Sub mPDFMaker_JPG_NOT_Compressed(ByVal JPGName As String, ByVal ErrName As String) Handles mPDFMaker.JPG_NOT_Compressed
         ' Файл не сжат
-        lblInfo.Text = "Файл " & JPGName & " не обработан"
+        Invoke(Sub() lblInfo.Text = "Файл " & JPGName & " не обработан")
     End Sub
     Private Sub mPDFMaker_PDF_Created(ByVal PDFName As String) Handles mPDFMaker.PDF_Created
-        lblInfo.Text = "Создан файл " & PDFName
-        lblPdf.Text = mPDFMaker.Count_PDF.ToString
+        Invoke(Sub()
+                   lblInfo.Text = "Создан файл " & PDFName
+                   lblPdf.Text = mPDFMaker.Count_PDF.ToString
+               End Sub)
     End Sub
     Private Sub mPDFMaker_PDF_NOT_Created(ByVal PDFName As String, ByVal ErrName As String) Handles mPDFMaker.PDF_NOT_Created
-        lblInfo.Text = "Файл " & PDFName & " не создан"
+        Invoke(Sub() lblInfo.Text = "Файл " & PDFName & " не создан")
     End Sub
 
     '------------------------Для BackgroundWorker1-----------------------------
@@ -194,7 +198,7 @@ Public Class frmMain
         ' Выполняем объединение JPG в PDF
         If CheckBox1.Checked Then
             ' Работаем со вложенными папками
-            For Each pathD As String In FileIO.FileSystem.GetDirectories(TextBox1.Text, FileIO.SearchOption.SearchAllSubDirectories)
+            For Each pathD As String In FileIO.FileSystem.GetDirectories(CStr(e.Argument), FileIO.SearchOption.SearchAllSubDirectories)
                 ' Пытаемся создать PDF из вложенной папки
                 pdf_create(pathD)
                 ' Получаем сигнал прерывания работы
@@ -203,7 +207,7 @@ Public Class frmMain
         End If
 
         ' Пытаемся создать PDF
-        pdf_create(TextBox1.Text)
+        pdf_create(CStr(e.Argument))
 
         ' StopWork stays True after the Stop press, so this shows once the subfolder loop and the
         ' root folder pass have returned.
@@ -221,6 +225,8 @@ Public Class frmMain
 
     ' Обработка файлов завершена
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+        ' A fault that ended the worker is shown, not passed off as a normal end.
+        If e.Error IsNot Nothing Then MsgBox(e.Error.ToString, MsgBoxStyle.Critical, "Ошибка")
         ' Count_JPG must be read before the maker is released below.
         lblInfo.Text = "Обработка завершена. Обработано " & mPDFMaker.Count_JPG & " файлов"
         ProgressBar1.Value = 0

@@ -10,6 +10,8 @@ Public Class FormTests
         SaveJpg(Path.Combine(root, "b.jpg"), 300, 200)
         SaveJpg(Path.Combine(subDir, "c.jpg"), 100, 100)
 
+        ' Makes a control touched from the worker thread throw, as under a debugger.
+        Control.CheckForIllegalCrossThreadCalls = True
         Using form As New frmMain
             form.Show()
             form.TextBox1.Text = root
