@@ -83,7 +83,6 @@ Friend Class JPG_to_PDF
                         If DateCrNow = False Then
 
                             File.SetCreationTime(pathPdf, DateCr)
-                            File.SetCreationTime(pathPdf, DateCr)
 
                         End If
                         Count_PDF = Count_PDF + 1
