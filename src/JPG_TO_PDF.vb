@@ -156,15 +156,11 @@ Friend Class JPG_to_PDF
         Dim img As Bitmap = Nothing
         Try
             img = CType(Bitmap.FromFile(mPathJpg), Bitmap)
-            Dim myEncoder As Encoder
 
             Dim myEncoderParameters As EncoderParameters
             myEncoderParameters = New EncoderParameters(1)
 
-            Dim myEncoderParameter1 As EncoderParameter
-            myEncoder = Encoder.Quality
-            myEncoderParameter1 = New EncoderParameter(myEncoder, mQual)
-            myEncoderParameters.Param(0) = myEncoderParameter1
+            myEncoderParameters.Param(0) = New EncoderParameter(Encoder.Quality, mQual)
             Me.ImageFileName = FileIO.FileSystem.GetTempFileName
 
             ' At quality 100 the original bytes are copied instead of re-encoded, so the image
